@@ -1,0 +1,124 @@
+' Stand-in for Internet Explorer's WebBrowser control, which needs Windows and COM.
+' It loads pages with WebClient and shows each one as text in a read-only TextBox.
+Namespace AxSHDocVw
+
+	Public Class AxWebBrowser
+		Inherits TextBox
+		Implements System.ComponentModel.ISupportInitialize
+
+		Public Event NewWindow2(ByVal sender As Object, ByVal e As DWebBrowserEvents2_NewWindow2Event)
+		Public Event DocumentComplete(ByVal sender As Object, ByVal e As DWebBrowserEvents2_DocumentCompleteEvent)
+		Public Event NavigateComplete2(ByVal sender As Object, ByVal e As DWebBrowserEvents2_NavigateComplete2Event)
+		Public Event DownloadComplete As EventHandler
+		Public Event StatusTextChange(ByVal sender As Object, ByVal e As DWebBrowserEvents2_StatusTextChangeEvent)
+		Public Event TitleChange(ByVal sender As Object, ByVal e As DWebBrowserEvents2_TitleChangeEvent)
+
+		Public OcxState As AxHost.State
+		Public RegisterAsBrowser As Boolean
+		' Set through their backing fields (_LocationURL ...) when a load ends.
+		Public ReadOnly Property LocationURL As String
+		Public ReadOnly Property LocationName As String
+		Public ReadOnly Property Document As WebBrowserDocument
+
+		Private WithEvents Client As WebClient
+		Private LoadAddress As String
+
+		Public Sub New()
+			Me.Multiline = True
+			Me.ReadOnly = True
+			Me.ScrollBars = System.Windows.Forms.ScrollBars.Both
+		End Sub
+
+		' The control itself, as NewWindow2's ppDisp takes it.
+		Public ReadOnly Property Application() As Object
+			Get
+				Return Me
+			End Get
+		End Property
+
+		Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+		End Sub
+
+		Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+		End Sub
+
+		Public Sub Navigate2(ByVal URL As String)
+			Dim Address As String
+			Address = URL
+			If Not Address.Contains("://") Then
+				Address = "http://" & Address
+			End If
+			Load(Address)
+		End Sub
+
+		Public Sub GoBack()
+		End Sub
+
+		Public Sub GoForward()
+		End Sub
+
+		Public Sub Refresh2()
+		End Sub
+
+		Public Sub [Stop]()
+		End Sub
+
+		Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT, Optional ByRef pvaIn As Object = Nothing, Optional ByRef pvaOut As Object = Nothing)
+		End Sub
+
+		' Loads asynchronously, so that the window stays live; ShowPage runs when the load ends.
+		Private Sub Load(ByVal Address As String)
+			LoadAddress = Address
+			RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent(Address))
+			Client = New WebClient
+			Try
+				Client.DownloadDataAsync(New Uri(Address))
+			Catch Failure As UriFormatException
+				ShowPage(Nothing, Failure)
+			End Try
+		End Sub
+
+		Private Sub Client_DownloadDataCompleted(ByVal sender As Object, ByVal e As DownloadDataCompletedEventArgs) Handles Client.DownloadDataCompleted
+			If e.Error Is Nothing Then
+				ShowPage(e.Result, Nothing)
+			Else
+				ShowPage(Nothing, e.Error)
+			End If
+		End Sub
+
+		' Shows the page decoded in its charset, or the message of the failure that ended the load.
+		Private Sub ShowPage(ByVal Page As Byte(), ByVal Failure As Exception)
+			Dim Charset As Match
+			Dim Title As Match
+			_LocationURL = LoadAddress
+			_LocationName = ""
+			_Document = New WebBrowserDocument
+			If Failure Is Nothing Then
+				' A charset in a <meta> tag comes first, then the one in the HTTP header.
+				Charset = Regex.Match(System.Text.Encoding.ASCII.GetString(Page), "<meta[^>]*charset\s*=\s*[""']?([\w-]+)", RegexOptions.IgnoreCase)
+				If Not Charset.Success Then
+					Charset = Regex.Match(CStr(Client.ResponseHeaders("Content-Type")), "charset=([\w-]+)", RegexOptions.IgnoreCase)
+				End If
+				If Charset.Success Then
+					_Document.charset = Charset.Groups(1).Value
+				End If
+				Text = _Document.Encoding.GetString(Page)
+				Title = Regex.Match(Text, "<title[^>]*>(.*?)</title>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+				If Title.Success Then
+					_LocationName = WebUtility.HtmlDecode(Title.Groups(1).Value).Trim()
+				End If
+			Else
+				Text = Failure.Message
+			End If
+			RaiseEvent NavigateComplete2(Me, New DWebBrowserEvents2_NavigateComplete2Event)
+			If LocationName <> "" Then
+				RaiseEvent TitleChange(Me, New DWebBrowserEvents2_TitleChangeEvent(LocationName))
+			End If
+			RaiseEvent DocumentComplete(Me, New DWebBrowserEvents2_DocumentCompleteEvent)
+			RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("完了"))
+			RaiseEvent DownloadComplete(Me, EventArgs.Empty)
+		End Sub
+
+	End Class
+
+End Namespace
