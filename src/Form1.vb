@@ -253,12 +253,12 @@ Public Class Form1
 	End Sub
 
 	Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-		Me.Cursor = Cursors.WaitCursor
 		Dim ListIndex As Integer
 
 		ListIndex = ListBox1.SelectedIndex
 		' SelectedIndex is -1 when the selection is cleared, for example after RemoveAt.
 		If ListIndex < 0 Then Exit Sub
+		Me.Cursor = Cursors.WaitCursor
 		AxWebBrowser1.Navigate2(BookmarkArr(0, ListIndex))
 
 	End Sub
