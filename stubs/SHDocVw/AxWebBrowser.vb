@@ -21,7 +21,12 @@ Namespace AxSHDocVw
 		Public ReadOnly Property Document As WebBrowserDocument
 
 		Private WithEvents Client As WebClient
+		Private History As New List(Of String)
+		Private HistoryIndex As Integer = -1
+		' The load in progress: its address, its place in History, and whether it drops the addresses ahead.
 		Private LoadAddress As String
+		Private LoadIndex As Integer
+		Private LoadAdds As Boolean
 
 		Public Sub New()
 			Me.Multiline = True
@@ -48,27 +53,44 @@ Namespace AxSHDocVw
 			If Not Address.Contains("://") Then
 				Address = "http://" & Address
 			End If
-			Load(Address)
+			Load(Address, HistoryIndex + 1, True)
 		End Sub
 
+		' With no page in that direction GoBack and GoForward throw, as the real control does.
 		Public Sub GoBack()
+			If HistoryIndex < 1 Then
+				Throw New InvalidOperationException("No page before this one.")
+			End If
+			Load(History(HistoryIndex - 1), HistoryIndex - 1, False)
 		End Sub
 
 		Public Sub GoForward()
+			If HistoryIndex + 1 >= History.Count Then
+				Throw New InvalidOperationException("No page after this one.")
+			End If
+			Load(History(HistoryIndex + 1), HistoryIndex + 1, False)
 		End Sub
 
+		' Loads the current page again, decoded in Document's charset.
 		Public Sub Refresh2()
+			Load(LocationURL, HistoryIndex, False)
 		End Sub
 
+		' Cancels a load in progress; the page shown before stays.
 		Public Sub [Stop]()
+			If Client IsNot Nothing AndAlso Client.IsBusy Then
+				Client.CancelAsync()
+			End If
 		End Sub
 
 		Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT, Optional ByRef pvaIn As Object = Nothing, Optional ByRef pvaOut As Object = Nothing)
 		End Sub
 
 		' Loads asynchronously, so that the window stays live; ShowPage runs when the load ends.
-		Private Sub Load(ByVal Address As String)
+		Private Sub Load(ByVal Address As String, ByVal Index As Integer, ByVal Adds As Boolean)
 			LoadAddress = Address
+			LoadIndex = Index
+			LoadAdds = Adds
 			RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent(Address))
 			Client = New WebClient
 			Try
@@ -79,7 +101,9 @@ Namespace AxSHDocVw
 		End Sub
 
 		Private Sub Client_DownloadDataCompleted(ByVal sender As Object, ByVal e As DownloadDataCompletedEventArgs) Handles Client.DownloadDataCompleted
-			If e.Error Is Nothing Then
+			If e.Cancelled Then
+				RaiseEvent DownloadComplete(Me, EventArgs.Empty)
+			ElseIf e.Error Is Nothing Then
 				ShowPage(e.Result, Nothing)
 			Else
 				ShowPage(Nothing, e.Error)
@@ -90,10 +114,20 @@ Namespace AxSHDocVw
 		Private Sub ShowPage(ByVal Page As Byte(), ByVal Failure As Exception)
 			Dim Charset As Match
 			Dim Title As Match
+			Dim Reloading As Boolean
+			' A refresh keeps the page's place in History and its Document, with the charset set there.
+			Reloading = (LoadIndex = HistoryIndex AndAlso Not LoadAdds)
+			If LoadAdds Then
+				History.RemoveRange(LoadIndex, History.Count - LoadIndex)
+				History.Add(LoadAddress)
+			End If
+			HistoryIndex = LoadIndex
 			_LocationURL = LoadAddress
 			_LocationName = ""
-			_Document = New WebBrowserDocument
-			If Failure Is Nothing Then
+			If Not Reloading Then
+				_Document = New WebBrowserDocument
+			End If
+			If Failure Is Nothing AndAlso Not Reloading Then
 				' A charset in a <meta> tag comes first, then the one in the HTTP header.
 				Charset = Regex.Match(System.Text.Encoding.ASCII.GetString(Page), "<meta[^>]*charset\s*=\s*[""']?([\w-]+)", RegexOptions.IgnoreCase)
 				If Not Charset.Success Then
@@ -102,6 +136,8 @@ Namespace AxSHDocVw
 				If Charset.Success Then
 					_Document.charset = Charset.Groups(1).Value
 				End If
+			End If
+			If Failure Is Nothing Then
 				Text = _Document.Encoding.GetString(Page)
 				Title = Regex.Match(Text, "<title[^>]*>(.*?)</title>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 				If Title.Success Then
@@ -110,12 +146,16 @@ Namespace AxSHDocVw
 			Else
 				Text = Failure.Message
 			End If
-			RaiseEvent NavigateComplete2(Me, New DWebBrowserEvents2_NavigateComplete2Event)
+			If Not Reloading Then
+				RaiseEvent NavigateComplete2(Me, New DWebBrowserEvents2_NavigateComplete2Event)
+			End If
 			If LocationName <> "" Then
 				RaiseEvent TitleChange(Me, New DWebBrowserEvents2_TitleChangeEvent(LocationName))
 			End If
-			RaiseEvent DocumentComplete(Me, New DWebBrowserEvents2_DocumentCompleteEvent)
-			RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("完了"))
+			If Not Reloading Then
+				RaiseEvent DocumentComplete(Me, New DWebBrowserEvents2_DocumentCompleteEvent)
+				RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("完了"))
+			End If
 			RaiseEvent DownloadComplete(Me, EventArgs.Empty)
 		End Sub
 
