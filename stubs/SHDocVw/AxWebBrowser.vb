@@ -27,11 +27,14 @@ Namespace AxSHDocVw
 		Private LoadAddress As String
 		Private LoadIndex As Integer
 		Private LoadAdds As Boolean
+		' The text-size level, 0 to 4.
+		Private Level As Integer = 2
 
 		Public Sub New()
 			Me.Multiline = True
 			Me.ReadOnly = True
 			Me.ScrollBars = System.Windows.Forms.ScrollBars.Both
+			Me.Font = New Font(Me.Font.FontFamily, 8 + 2 * Level)
 		End Sub
 
 		' The control itself, as NewWindow2's ppDisp takes it.
@@ -83,7 +86,28 @@ Namespace AxSHDocVw
 			End If
 		End Sub
 
+		' OLECMDID_ZOOM takes a level from 0 to 4 in pvaIn, if it holds one, and gives the level in pvaOut.
+		' OLECMDID_PRINTPREVIEW opens a window that shows the page, as no printer is at hand.
 		Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT, Optional ByRef pvaIn As Object = Nothing, Optional ByRef pvaOut As Object = Nothing)
+			Dim Preview As Form
+			Dim Sheet As TextBox
+			If cmdID = SHDocVw.OLECMDID.OLECMDID_ZOOM Then
+				If TypeOf pvaIn Is Integer AndAlso CInt(pvaIn) >= 0 AndAlso CInt(pvaIn) <= 4 Then
+					Level = CInt(pvaIn)
+					Me.Font = New Font(Me.Font.FontFamily, 8 + 2 * Level)
+				End If
+				pvaOut = Level
+			Else
+				Preview = New Form
+				Sheet = New TextBox
+				Sheet.Multiline = True
+				Sheet.ReadOnly = True
+				Sheet.Dock = DockStyle.Fill
+				Sheet.Text = Text
+				Preview.Text = LocationName
+				Preview.Controls.Add(Sheet)
+				Preview.Show()
+			End If
 		End Sub
 
 		' Loads asynchronously, so that the window stays live; ShowPage runs when the load ends.
@@ -115,6 +139,7 @@ Namespace AxSHDocVw
 			Dim Charset As Match
 			Dim Title As Match
 			Dim Reloading As Boolean
+			Dim NewWindow As DWebBrowserEvents2_NewWindow2Event
 			' A refresh keeps the page's place in History and its Document, with the charset set there.
 			Reloading = (LoadIndex = HistoryIndex AndAlso Not LoadAdds)
 			If LoadAdds Then
@@ -157,6 +182,14 @@ Namespace AxSHDocVw
 				RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("完了"))
 			End If
 			RaiseEvent DownloadComplete(Me, EventArgs.Empty)
+			' Each window that the page opens goes to the browser that a NewWindow2 handler hands back.
+			For Each Popup As Match In Regex.Matches(Text, "window\.open\(\s*['""]([^'""]+)['""]")
+				NewWindow = New DWebBrowserEvents2_NewWindow2Event
+				RaiseEvent NewWindow2(Me, NewWindow)
+				If Not NewWindow.cancel AndAlso TypeOf NewWindow.ppDisp Is AxWebBrowser Then
+					CType(NewWindow.ppDisp, AxWebBrowser).Navigate2(New Uri(New Uri(LocationURL), Popup.Groups(1).Value).AbsoluteUri)
+				End If
+			Next
 		End Sub
 
 	End Class
