@@ -5,12 +5,16 @@ Module Browser
 
 	Private Loads As Integer
 
-	' Writes bookmark.txt, shows a Form1 and waits until its home page load has ended.
-	Public Function Start(ByVal Bookmarks As String) As Form1
+	' Writes bookmark.txt, shows a Form1 and waits until its home page load has ended, unless told not to.
+	Public Function Start(ByVal Bookmarks As String, Optional ByVal Waits As Boolean = True) As Form1
 		Dim F As New Form1
 		System.IO.File.WriteAllText(F.MakeBookmarkFileName(), Bookmarks)
 		AddHandler F.AxWebBrowser1.DownloadComplete, AddressOf Counted
-		Act(AddressOf F.Show)
+		If Waits Then
+			Act(AddressOf F.Show)
+		Else
+			F.Show()
+		End If
 		Return F
 	End Function
 

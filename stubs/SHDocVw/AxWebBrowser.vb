@@ -74,8 +74,11 @@ Namespace AxSHDocVw
 			Load(History(HistoryIndex + 1), HistoryIndex + 1, False)
 		End Sub
 
-		' Loads the current page again, decoded in Document's charset.
+		' Loads the current page again, decoded in Document's charset; before the first page it does nothing.
 		Public Sub Refresh2()
+			If LocationURL Is Nothing Then
+				Return
+			End If
 			Load(LocationURL, HistoryIndex, False)
 		End Sub
 
@@ -88,9 +91,13 @@ Namespace AxSHDocVw
 
 		' OLECMDID_ZOOM takes a level from 0 to 4 in pvaIn, if it holds one, and gives the level in pvaOut.
 		' OLECMDID_PRINTPREVIEW opens a window that shows the page, as no printer is at hand.
+		' Before the first page there is no document to take a command, and ExecWB throws, as the real control does.
 		Public Sub ExecWB(ByVal cmdID As SHDocVw.OLECMDID, ByVal cmdexecopt As SHDocVw.OLECMDEXECOPT, Optional ByRef pvaIn As Object = Nothing, Optional ByRef pvaOut As Object = Nothing)
 			Dim Preview As Form
 			Dim Sheet As TextBox
+			If Document Is Nothing Then
+				Throw New InvalidOperationException("No page has loaded yet.")
+			End If
 			If cmdID = SHDocVw.OLECMDID.OLECMDID_ZOOM Then
 				If TypeOf pvaIn Is Integer AndAlso CInt(pvaIn) >= 0 AndAlso CInt(pvaIn) <= 4 Then
 					Level = CInt(pvaIn)
