@@ -114,9 +114,11 @@ Public Class Form1
 	End Sub
 
 	Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-		Dim Fontsize As Byte
+		Dim Fontsize As Integer
 		' Switches between zoom levels 4 and 3. Any level other than 4 becomes 4.
-		Fontsize = CType(GetFontSize(AxWebBrowser1), Byte)
+		' While the level can't be read (-1), for example before any page has loaded, nothing changes.
+		Fontsize = GetFontSize(AxWebBrowser1)
+		If Fontsize < 0 Then Exit Sub
 		If Fontsize = 4 Then
 			Fontsize = CType(3, Byte)
 		Else

@@ -3,7 +3,10 @@ Public Class PageWindowTests
 	<Fact>
 	Public Sub TextSizeSwitchesToFourThenThree()
 		Dim F As Form1
-		F = Start("")
+		F = Start("", False)
+		' Before the first page the level can't be read, and the click changes nothing.
+		F.Button7.PerformClick()
+		Pump(Function() F.AxWebBrowser1.Document IsNot Nothing)
 		F.Button7.PerformClick()
 		Assert.Equal(4, F.GetFontSize(F.AxWebBrowser1))
 		F.Button7.PerformClick()
