@@ -20,7 +20,10 @@ Public Class PageWindowTests
 		Dim Preview As Form
 		Dim Address As String
 		Address = Page("<title>印刷</title>本文")
-		F = Start("")
+		F = Start("", False)
+		' Before the first page there is nothing to preview.
+		F.Button6.PerformClick()
+		Pump(Function() F.AxWebBrowser1.Document IsNot Nothing)
 		Act(Sub() F.AxWebBrowser1.Navigate2(Address))
 		F.Button6.PerformClick()
 		Preview = Application.OpenForms.Cast(Of Form)().Last()
