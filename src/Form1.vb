@@ -189,6 +189,8 @@ Public Class Form1
 	End Sub
 
 	Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+		' Before any page has loaded there is nothing to add.
+		If Url = "" Then Exit Sub
 		' A page without a title is saved under its URL.
 		If HtmlName = "" Then
 			HtmlName = Url

@@ -6,7 +6,10 @@ Public Class BookmarkTests
 		Dim Titled As String, Untitled As String
 		Titled = Page("<title>題名</title>")
 		Untitled = Page("<p>no title</p>")
-		F = Start("")
+		F = Start("", False)
+		' Before the first page there is nothing to add.
+		F.Button9.PerformClick()
+		Pump(Function() F.AxWebBrowser1.Document IsNot Nothing)
 		Act(Sub() F.AxWebBrowser1.Navigate2(Titled))
 		F.Button9.PerformClick()
 		Act(Sub() F.AxWebBrowser1.Navigate2(Untitled))
