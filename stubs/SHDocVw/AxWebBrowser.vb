@@ -76,9 +76,7 @@ Namespace AxSHDocVw
 
 		' Loads the current page again, decoded in Document's charset; before the first page it does nothing.
 		Public Sub Refresh2()
-			If LocationURL Is Nothing Then
-				Return
-			End If
+			If LocationURL Is Nothing Then Exit Sub
 			Load(LocationURL, HistoryIndex, False)
 		End Sub
 
