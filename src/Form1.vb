@@ -102,7 +102,7 @@ Public Class Form1
 				BookmarkArr(0, BCAddress) = CStrUrl
 				BookmarkArr(1, BCAddress) = CStrName
 				ListBox1.Items.Add(CStrName)
-				BCAddress += CType(1, Byte)
+				BCAddress += 1
 			Loop
 			FileClose(1)
 			EoFIndex = BCAddress	'グローバル変数に入れる
@@ -124,9 +124,9 @@ Public Class Form1
 		Fontsize = GetFontSize(AxWebBrowser1)
 		If Fontsize < 0 Then Exit Sub
 		If Fontsize = 4 Then
-			Fontsize = CType(3, Byte)
+			Fontsize = 3
 		Else
-			Fontsize = CType(4, Byte)
+			Fontsize = 4
 		End If
 		SetFontSize(AxWebBrowser1, Fontsize)
 	End Sub
@@ -200,7 +200,7 @@ Public Class Form1
 		' ListBox1 holds EoFIndex items, so inserting at EoFIndex appends to the end, in step with
 		' the array.
 		ListBox1.Items.Insert(EoFIndex, HtmlName)
-		EoFIndex = CType(EoFIndex + 1, Byte)
+		EoFIndex += 1
 	End Sub
 
 	Private Sub AxWebBrowser1_NavigateComplete2(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event) Handles AxWebBrowser1.NavigateComplete2
@@ -230,9 +230,9 @@ Public Class Form1
 			Do Until i = EoFIndex
 				BookmarkArr(0, i) = BookmarkArr(0, i + 1)
 				BookmarkArr(1, i) = BookmarkArr(1, i + 1)
-				i += CType(1, Byte)
+				i += 1
 			Loop
-			EoFIndex = CType(EoFIndex - 1, Byte)
+			EoFIndex -= 1
 			ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
 		End If
 	End Sub
@@ -255,7 +255,7 @@ Public Class Form1
 		FileOpen(1, BookmarkFile, OpenMode.Output)
 		Do Until BCAddress = EoFIndex		'Address = EOFIndexになるまでループ
 			WriteLine(1, BookmarkArr(0, BCAddress), BookmarkArr(1, BCAddress))
-			BCAddress += CType(1, Byte)
+			BCAddress += 1
 		Loop
 		FileClose(1)
 	End Sub
@@ -306,7 +306,7 @@ Public Class Form1
 
 	Public Property ListBoxItemsInsert() As String
 		Get
-			Return CStr(-1)
+			Return "-1"
 		End Get
 		Set(ByVal Value As String)
 
