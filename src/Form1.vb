@@ -141,15 +141,15 @@ Public Class Form1
 	End Sub
 
 	Public Function GetFontSize(ByVal ctrl As AxSHDocVw.AxWebBrowser) As Integer
-		Dim p1 As New Object, p2 As New Object
+		Dim pvaIn As New Object, pvaOut As New Object
 
 		Try
-			' p1 is left empty, so the call returns the current level in p2 without changing it.
+			' pvaIn is left empty, so the call returns the current level in pvaOut without changing it.
 			' Any failure returns -1.
 			ctrl.ExecWB( _
 				SHDocVw.OLECMDID.OLECMDID_ZOOM, _
-				SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, p1, p2)
-			Return CType(p2, Integer)
+				SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DONTPROMPTUSER, pvaIn, pvaOut)
+			Return CType(pvaOut, Integer)
 		Catch
 			Return -1
 		End Try
